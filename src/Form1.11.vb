@@ -10,7 +10,6 @@ Imports System.Net.Mail
 Partial Public Class Form1
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Public Declare Function s Lib "winmm.dll" Alias "mciSendStringA" (ByVal ab As String, ByVal ass As String, ByVal sz As Integer, ByVal aas As Integer) As Integer
 
 #Region "CD / DVD / youtube"
 

@@ -4,9 +4,6 @@ Imports System.IO
 Partial Public Class Form1
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Declare Function s Lib "winmm.dll" Alias "mciSendStringA" _
-    (ByVal ab As String, ByVal ass As String, ByVal ss As Integer, ByVal aas As Integer) As Integer
-
     Sub DNxHD36_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles DNxHD36.DoWork
 
         Dim duration As String

@@ -6,9 +6,6 @@ Partial Public Class Form1
 
 #Region "Déclaration & controle du bouton Annuler"
 
-    Public Declare Function s Lib "winmm.dll" Alias "mciSendStringA" (
-        ByVal ab As String, ByVal ass As String, ByVal ss As Integer, ByVal aas As Integer) As Integer
-
 #End Region
 
 #Region "Encodage en H.264 paramétrable"

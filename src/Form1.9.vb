@@ -1,7 +1,6 @@
 Imports System.IO
 Partial Public Class Form1
     Inherits DevComponents.DotNetBar.Office2007Form
-    Declare Function s Lib "winmm.dll" Alias "mciSendStringA" (ByVal ab As String, ByVal ass As String, ByVal sa As Integer, ByVal aas As Integer) As Integer
 
     ''' <summary>
     ''' Encodes every queued clip to a QuickTime MJPEG file, optionally trimmed, deinterlaced,

@@ -1,0 +1,70 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Drives the program's windows as a person would: pumps the window messages while a job runs,
+''' and answers the message boxes that the program shows, from any thread, in the order given.
+''' </summary>
+Friend Module Ui
+    ''' <summary>"title | text" of each message box answered, in order.</summary>
+    Public ReadOnly Shown As New List(Of String)
+    ''' <summary>Answers to give, in order; with none left, a box is answered Yes.</summary>
+    Public ReadOnly Answers As New Queue(Of DialogResult)
+    ''' <summary>What to do with another dialog (file, folder): return True once handled.</summary>
+    Public OnDialog As Func(Of Form, Boolean) = Function(f) False
+
+    Private ReadOnly handled As New HashSet(Of Form)
+    Private ReadOnly watcher As New Timer(AddressOf Watch, Nothing, 100, 100)
+
+    ''' <summary>The program runs from the run folder (run.sh gives it), where its tools are.</summary>
+    Sub New()
+        Environment.CurrentDirectory = Environment.GetEnvironmentVariable("FFMPEG_RUN")
+    End Sub
+
+    ''' <summary>The program's default form instances, as the program itself reaches them.</summary>
+    Public ReadOnly Property Forms As FFMPEG.My.MyProject.MyForms
+        Get
+            Return FFMPEG.My.MyProject.Forms
+        End Get
+    End Property
+
+    Public Sub Reset()
+        SyncLock handled
+            Shown.Clear() : Answers.Clear() : handled.Clear()
+            OnDialog = Function(f) False
+        End SyncLock
+    End Sub
+
+    Private Sub Watch(state As Object)
+        SyncLock handled
+            For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+                If handled.Contains(f) OrElse Not f.Visible Then Continue For
+                If f.GetType().Name = "MessageBoxForm" Then
+                    handled.Add(f)
+                    Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)
+                    Shown.Add(f.Text & " | " & text)
+                    Dim answer = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.Yes)
+                    f.BeginInvoke(Sub() f.DialogResult = answer)
+                ElseIf OnDialog(f) Then
+                    handled.Add(f)
+                End If
+            Next
+        End SyncLock
+    End Sub
+
+    ''' <summary>Pumps the window messages until the condition holds; fails after the timeout.</summary>
+    Public Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 120)
+        Dim limit = Date.Now.AddSeconds(seconds)
+        Do Until condition()
+            If Date.Now > limit Then Throw New TimeoutException("still waiting; boxes: " & String.Join(" / ", Shown))
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ''' <summary>Pumps the window messages for a while.</summary>
+    Public Sub Pump(milliseconds As Integer)
+        Dim limit = Date.Now.AddMilliseconds(milliseconds)
+        WaitFor(Function() Date.Now > limit)
+    End Sub
+End Module
