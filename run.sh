@@ -35,12 +35,12 @@ export MONO_IOMAP=all LANG=fr_FR.UTF-8
 case "${1:-}" in
   start)
     cd run && export FFMPEG_RUN=$PWD
-    if [ -n "${DISPLAY:-}" ]; then exec mono FFMPEG.exe; else exec xvfb-run -a mono FFMPEG.exe; fi ;;
+    if [ -n "${DISPLAY:-}" ]; then exec mono FFMPEG.exe; else exec xvfb-run -a -n "${XVFB_SERVERNUM:-99}" mono FFMPEG.exe; fi ;;
   test)
     dotnet build tests/FFMPEG.Tests.vbproj -nologo -v q "-clp:ErrorsOnly;NoSummary"
     cd run && export FFMPEG_RUN=$PWD
     status=0
-    xvfb-run -a -s "-screen 0 1280x1024x24" mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe \
+    xvfb-run -a -n "${XVFB_SERVERNUM:-99}" -s "-screen 0 1280x1024x24" mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe \
       ../tests/bin/Debug/net48/FFMPEG.Tests.dll -parallel none -noshadow -xml ../tests/bin/results.xml || status=$?
     sed -n 's/.*<assembly .* passed="\([0-9]*\)" failed="\([0-9]*\)".*/\1 passed, \2 failed/p' ../tests/bin/results.xml
     exit $status ;;
