@@ -1,7 +1,7 @@
 #!/usr/bin/env bash
 # Builds the program and the tool stand-ins and lays out the run folder (run/), then
 #   bash run.sh start   starts the program (in the current DISPLAY, or in Xvfb when there is none)
-#   bash run.sh test    builds the tests and runs them in Xvfb
+#   bash run.sh test    builds the tests and runs them in Xvfb (more words go to the xunit runner)
 #   bash run.sh         only builds and lays out run/
 set -euo pipefail
 cd "$(dirname "$0")"
@@ -41,7 +41,7 @@ case "${1:-}" in
     cd run && export FFMPEG_RUN=$PWD
     status=0
     xvfb-run -a -n "${XVFB_SERVERNUM:-99}" -s "-screen 0 1280x1024x24" mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe \
-      ../tests/bin/Debug/net48/FFMPEG.Tests.dll -parallel none -noshadow -xml ../tests/bin/results.xml || status=$?
+      ../tests/bin/Debug/net48/FFMPEG.Tests.dll -parallel none -noshadow -xml ../tests/bin/results.xml "${@:2}" || status=$?
     sed -n 's/.*<assembly .* passed="\([0-9]*\)" failed="\([0-9]*\)".*/\1 passed, \2 failed/p' ../tests/bin/results.xml
     exit $status ;;
 esac
