@@ -16,7 +16,9 @@ for tool in ffmpeg ffprobe HandBrakeCLI MediaInfo dvdauthor youtube-dl r128gain 
   install -m 755 stubs/tools/bin/Debug/net48/tools.exe "run/outils/$tool.exe"
 done
 
-# Each tool at FOLDER/name, and a link literally named FOLDER\name for the program's checks.
+# Each tool under the name the program checks, literally "FOLDER\name", and at FOLDER/name a link
+# to it, where Mono's Process.Start and CopyFile look. Without the file, the link is left dangling
+# and the check fails, as it should; the setup window's copy then goes through the link.
 for file in 'FFMPEG\ffmpeg.exe' 'FFMPEG\ffprobe.exe' 'HandBrake\HandBrakeCLI.exe' 'cdda2wav\cdda2wav.exe' \
   'cdda2wav\cygwin1.dll' 'cdburner\cdbxpcmd.exe' 'cdburner\cdbxpcmd.exe.manifest' 'cdburner\CsLib.dll' \
   'cdburner\Interop.RocketDivision.StarBurnX.dll' 'cdburner\Native.CsLib.manifest' 'cdburner\StarBurn.dll' \
@@ -26,8 +28,8 @@ for file in 'FFMPEG\ffmpeg.exe' 'FFMPEG\ffprobe.exe' 'HandBrake\HandBrakeCLI.exe
   'dvdauthor\cygxml2-2.dll'; do
   target=${file//\\//}
   mkdir -p "run/$(dirname "$target")"
-  cp "run/outils/${target#*/}" "run/$target" 2>/dev/null || cp "run/outils/$(basename "$target")" "run/$target"
-  ln -s "$target" "run/$file"
+  cp -p "run/outils/${target#*/}" "run/$file" 2>/dev/null || cp -p "run/outils/$(basename "$target")" "run/$file"
+  ln -sr "run/$file" "run/$target"
 done
 ln -s /usr/share/fonts/truetype/liberation/LiberationSans-Regular.ttf run/arial.ttf
 
