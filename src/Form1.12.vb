@@ -428,7 +428,7 @@ Partial Public Class Form1
             ' And binds tighter than Or, so this stops after 2000 lines, or once all three values
             ' have been read.
             If compteur > 2000 Or Not entrelace = Nothing And Not tff = Nothing And Not dnxhdwidth = Nothing Then
-                objframe.Kill() ' on ferme l'objet
+                Try : objframe.Kill() : Catch : End Try ' on ferme l'objet
             End If
         Loop Until compteur > 2000 Or Not entrelace = Nothing And Not tff = Nothing And Not dnxhdwidth = Nothing
         objframe.WaitForExit() 'on attend la fin de l'execution
