@@ -330,7 +330,7 @@ Partial Public Class Form1
             If ligne.Contains("Video:") Then
                 Dim resolution As String = ligne
                 resolution = resolution.Substring(resolution.IndexOf("Video:"))
-                Dim resolution2() As String = resolution.Split(",")
+                Dim resolution2() As String = System.Text.RegularExpressions.Regex.Split(resolution, ",(?![^(]*\))") ' commas inside "(...)" (newer ffprobe) do not split
                 ' The third comma-separated field after "Video:" is expected to be the frame size,
                 ' e.g. " 1920x1080 [SAR ...". The text after "x" and before "[" is the height;
                 ' 1080 * 0.075 gives tc = 81.
@@ -428,7 +428,7 @@ Partial Public Class Form1
             ' And binds tighter than Or, so this stops after 2000 lines, or once all three values
             ' have been read.
             If compteur > 2000 Or Not entrelace = Nothing And Not tff = Nothing And Not dnxhdwidth = Nothing Then
-                objframe.Kill() ' on ferme l'objet
+                Try : objframe.Kill() : Catch : End Try ' on ferme l'objet (a short file's probe may have ended)
             End If
         Loop Until compteur > 2000 Or Not entrelace = Nothing And Not tff = Nothing And Not dnxhdwidth = Nothing
         objframe.WaitForExit() 'on attend la fin de l'execution

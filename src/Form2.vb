@@ -128,6 +128,7 @@ Public Partial Class Form2
             ' ElseIf branch and leaves h264 disabled. Clearing compression after this line would
             ' reopen the H.264 group.
             autotime.Checked = False
+            auto = Nothing ' the handler above leaves it set, and Auto's 25 fps would replace the rate typed for RAW
             autotime.Enabled = False
             h264.Enabled = False
             wide.Checked = False

@@ -426,7 +426,7 @@ Public Class Form3
                 If fh.Text < 10 Then
                     length1 = "0" & fh.Text
                 Else
-                    length1 = sh.Text
+                    length1 = fh.Text
                 End If
                 If fmin.Text < 10 Then
                     length2 = "0" & fmin.Text

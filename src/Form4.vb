@@ -32,7 +32,7 @@ Public Class Form4
                 'Taille
                 f = t.Text
 
-                resultat = (f / (((c * 3600) + (b * 60) + d)) + (e2 / 8 / 1000)) * 8 * 1000
+                resultat = (f / (((c * 3600) + (b * 60) + d)) - (e2 / 8 / 1000)) * 8 * 1000
                 resultat = Format(resultat, "#0,000")
                 v.Text = resultat
                 ' The shared field, not the local of the same name, records that a bitrate was
