@@ -330,7 +330,7 @@ Partial Public Class Form1
             If ligne.Contains("Video:") Then
                 Dim resolution As String = ligne
                 resolution = resolution.Substring(resolution.IndexOf("Video:"))
-                Dim resolution2() As String = resolution.Split(",")
+                Dim resolution2() As String = System.Text.RegularExpressions.Regex.Split(resolution, ",(?![^(]*\))") ' commas inside "(...)" (newer ffprobe) do not split
                 ' The third comma-separated field after "Video:" is expected to be the frame size,
                 ' e.g. " 1920x1080 [SAR ...". The text after "x" and before "[" is the height;
                 ' 1080 * 0.075 gives tc = 81.
