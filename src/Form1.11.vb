@@ -316,7 +316,7 @@ Partial Public Class Form1
         destinationpath = destination
 
         Dim outnamesansguil As String
-        outnamesansguil = destination & webname.Replace("""", "")
+        outnamesansguil = destination & "\" & webname.Replace("""", "")
 
         Dim writename As String
         ' Quotes in the reported name are removed before it is used in any path.

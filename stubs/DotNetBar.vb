@@ -36,6 +36,11 @@ Namespace Global.DevComponents.DotNetBar.Controls
     Public Class ProgressBarX
         Inherits System.Windows.Forms.ProgressBar
 
+        ' DotNetBar's bar takes a transparent BackColor (Form5 sets one); a plain ProgressBar throws.
+        Public Sub New()
+            SetStyle(System.Windows.Forms.ControlStyles.SupportsTransparentBackColor, True)
+        End Sub
+
         Public ReadOnly Property BackgroundStyle As New ElementStyle
 
         Public Shadows Property Style As eDotNetBarStyle

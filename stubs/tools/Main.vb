@@ -15,7 +15,7 @@ Module Main
             Case "handbrakecli" : Return PassOn("HandBrakeCLI", args.Select(AddressOf HandBrake.Argument).ToArray())
             Case "mediainfo" : Return MediaInfo.Run(args)
             Case "dvdauthor" : Return DvdAuthor.Run(args)
-            Case "youtube-dl" : Return PassOn("yt-dlp", args)
+            Case "youtube-dl" : Return YoutubeDl.Run(args)
             Case "r128gain" : Return R128Gain.Run(args)
             Case "cdbxpcmd" : Return Burner.Run(args)
             Case "cdda2wav" : Return CdReader.Run(args)
