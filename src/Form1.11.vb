@@ -475,7 +475,7 @@ Partial Public Class Form1
         myFtpUploadWebClient.Credentials = New NetworkCredential(Form7.FTPuser, Form7.FTPpass)
         ' The upload runs asynchronously. The caller's wait loop, not this method, blocks until it
         ' ends.
-        myFtpUploadWebClient.UploadFileAsync(Uri, uploadfile)
+        Invoke(Sub() myFtpUploadWebClient.UploadFileAsync(Uri, uploadfile))
         demarrer.Enabled = False
     End Sub
 
