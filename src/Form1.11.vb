@@ -564,7 +564,7 @@ Partial Public Class Form1
         Cursor = Cursors.Default
         ' dest.Text held the remote path during progress. It is put back here, from the
         ' destinationpath saved in upload() when CheckBox3 is checked.
-        If CheckBox3.Checked = False Then
+        If CheckBox3.Checked = False And ComboBox1.Text <> "Web vidéo" Then
             dest.Text = "Identique à la source"
         Else
             dest.Text = destinationpath

@@ -60,35 +60,40 @@ Public Class FtpTests
         End Try
     End Sub
 
-    ''' <summary>With a server kept, the job waits for its result's upload before it ends; "Envoyer"
-    ''' sends the selected listed files.</summary>
+    ''' <summary>With a server kept, a job (Web vidéo) waits for its result's upload before it ends,
+    ''' then shows its destination again; "Envoyer" sends the selected listed files.</summary>
     <Fact>
     Public Sub JobsAndEnvoyerUploadToTheKeptServer()
         Ui.Reset()
-        Dim root As String = Nothing, port As Integer
+        Dim root As String = Nothing, port As Integer, webPort As Integer
         Dim server = Ftp(root, port)
-        Dim clip = Media.Clip("upload"), texts As New Collections.Concurrent.ConcurrentQueue(Of String)
+        Dim clip = Media.Clip("upload"), out = Path.GetDirectoryName(Media.Clip("upload-out"))
+        Dim web = Serve($"-m http.server PORT --bind 127.0.0.1 --directory ""{Path.GetDirectoryName(clip)}""", webPort)
+        Dim texts As New Collections.Concurrent.ConcurrentQueue(Of String)
+        Ui.OnDialog = Function(f) WebTests.Address(f, $"http://127.0.0.1:{webPort}/clip.mp4", False)
         Form7.FTP = $"ftp://127.0.0.1:{port}/videos" : Form7.FTPuser = "alice" : Form7.FTPpass = "secret"
         Try
             Dim main = Ui.Forms.Form1
             main.Show()
             AddHandler main.boxencode.TextChanged, Sub() texts.Enqueue(main.boxencode.Text)
-            main.CheckBox2.Checked = False
-            main.ListBox1.Items.Add(clip)
-            main.ComboBox1.Text = "WAV"
+            main.ComboBox1.Text = "Web vidéo"
+            main.dest.Text = out
             main.demarrer.PerformClick()
-            Ui.WaitFor(Function() Not main.wave.IsBusy)
-            Assert.Equal(New FileInfo(Path.ChangeExtension(clip, ".wav")).Length, New FileInfo(Path.Combine(root, "clip.wav")).Length)
+            Ui.WaitFor(Function() Not main.youtube.IsBusy)
+            Assert.Equal(File.ReadAllBytes(clip), File.ReadAllBytes(Path.Combine(root, "clip.mp4")))
             Assert.Contains("Envoi terminé !", texts)
+            Assert.Equal(out, main.dest.Text)
+            File.WriteAllText(Path.Combine(out, "notes.txt"), "notes")
+            main.ListBox1.Items.Add(Path.Combine(out, "notes.txt"))
             main.ListBox1.SelectedIndex = 0
             main.Eserver.PerformClick()
             Ui.WaitFor(Function() Not main.directupload.IsBusy)
-            Assert.Equal(File.ReadAllBytes(clip), File.ReadAllBytes(Path.Combine(root, "clip.mp4")))
+            Assert.Equal("notes", File.ReadAllText(Path.Combine(root, "notes.txt")))
             Assert.Equal("Envoi sur serveur FTP terminé !", main.boxencode.Text)
             main.Close()
         Finally
             Form7.FTP = Nothing
-            [Stop](server)
+            [Stop](server) : [Stop](web)
         End Try
     End Sub
 

@@ -114,7 +114,7 @@ Public Class WebTests
     End Sub
 
     ''' <summary>Fills in the program's Form6 (shown by the download worker) and presses OK.</summary>
-    Private Function Address(f As Form, url As String, wav As Boolean) As Boolean
+    Friend Shared Function Address(f As Form, url As String, wav As Boolean) As Boolean
         If f.GetType().Name <> "Form6" Then Return False
         Dim web = CType(f, FFMPEG.Form6)
         f.BeginInvoke(Sub()
