@@ -316,7 +316,7 @@ Partial Public Class Form1
         destinationpath = destination
 
         Dim outnamesansguil As String
-        outnamesansguil = destination & webname.Replace("""", "")
+        outnamesansguil = destination & "\" & webname.Replace("""", "")
 
         Dim writename As String
         ' Quotes in the reported name are removed before it is used in any path.
@@ -475,7 +475,7 @@ Partial Public Class Form1
         myFtpUploadWebClient.Credentials = New NetworkCredential(Form7.FTPuser, Form7.FTPpass)
         ' The upload runs asynchronously. The caller's wait loop, not this method, blocks until it
         ' ends.
-        myFtpUploadWebClient.UploadFileAsync(Uri, uploadfile)
+        Invoke(Sub() myFtpUploadWebClient.UploadFileAsync(Uri, uploadfile))
         demarrer.Enabled = False
     End Sub
 
@@ -564,7 +564,7 @@ Partial Public Class Form1
         Cursor = Cursors.Default
         ' dest.Text held the remote path during progress. It is put back here, from the
         ' destinationpath saved in upload() when CheckBox3 is checked.
-        If CheckBox3.Checked = False Then
+        If CheckBox3.Checked = False And ComboBox1.Text <> "Web vidéo" Then
             dest.Text = "Identique à la source"
         Else
             dest.Text = destinationpath
