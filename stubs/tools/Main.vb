@@ -12,7 +12,7 @@ Module Main
         Select Case Path.GetFileNameWithoutExtension(Environment.GetCommandLineArgs()(0)).ToLowerInvariant()
             Case "ffmpeg" : Return PassOn("ffmpeg", args)
             Case "ffprobe" : Return PassOn("ffprobe", args)
-            Case "handbrakecli" : Return PassOn("HandBrakeCLI", args.Select(AddressOf HandBrake.Argument).ToArray())
+            Case "handbrakecli" : Return HandBrake.Run(args)
             Case "mediainfo" : Return MediaInfo.Run(args)
             Case "dvdauthor" : Return DvdAuthor.Run(args)
             Case "youtube-dl" : Return PassOn("yt-dlp", args)
