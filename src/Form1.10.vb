@@ -36,7 +36,7 @@ Partial Public Class Form1
 
 
                 Dim pathdvd As String = Path.GetDirectoryName(fichier)
-                Dim split() As String = pathdvd.Split("\")
+                Dim split() As String = pathdvd.Split("\"c, "/"c)
                 ' The disc name is the folder above VIDEO_TS. For
                 ' D:\Films\Holiday\VIDEO_TS\VIDEO_TS.IFO it is "Holiday".
                 Dim newname As String = split(split.Length - 2)
@@ -49,7 +49,6 @@ Partial Public Class Form1
                     ' on each Yes and ends on No.
                     If message = 6 Then
                         MessageBox.Show("Insérez un nouveau DVD", "Nouvelle copie", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
-                        objburn.StartInfo.Arguments = "--burn-video -device:" + disk + " -name:" + newname + " -folder[\]:" + """" + Path.GetDirectoryName(fichier) + """"
                         boxencode.ForeColor = Color.DarkGray
                         boxencode.Text = "Vérification du disque"
                         Do
@@ -57,6 +56,7 @@ Partial Public Class Form1
                             checkdisk()
 
                         Loop While check = True
+                        objburn.StartInfo.Arguments = "--burn-video -device:" + disk + " -name:" + newname + " -folder[\]:" + """" + Path.GetDirectoryName(fichier) + """"
                         burndvd()
                     End If
                 Loop While message <> 7
@@ -240,7 +240,6 @@ Partial Public Class Form1
                     message1 = MessageBox.Show("Voulez-vous faire une nouvelle copie ?", "DVD terminé", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     If message1 = 6 Then
                         MessageBox.Show("Insérez un nouveau DVD", "Nouvelle copie", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
-                        objburn.StartInfo.Arguments = "--burn-video -device:" + disk + " -name:" + namefile + " -folder[\]:" + """" + pathtemp + "dvd\VIDEO_TS" + """"
                         boxencode.ForeColor = Color.DarkGray
                         boxencode.Text = "Vérification du disque"
                         Do
@@ -248,6 +247,7 @@ Partial Public Class Form1
                             checkdisk()
 
                         Loop While check = True
+                        objburn.StartInfo.Arguments = "--burn-video -device:" + disk + " -name:" + namefile + " -folder[\]:" + """" + pathtemp + "dvd\VIDEO_TS" + """"
                         burndvd()
                     End If
                 Loop While message1 <> 7

@@ -200,6 +200,7 @@ Partial Public Class Form1
                 Dim bar As String
                 'nom de la piste
                 If Form2.inout <> Nothing Then
+                    Indexstr = name
                     If Form3.index < 10 Then
                         boxencode.Text = "En cours : " & drive & "Titre_0" & name & ".wav"
                         bar = " Titre_0" & name & ".wav"
@@ -238,7 +239,7 @@ Partial Public Class Form1
 
                 'lancement du rip
                 point()
-                objripcd.StartInfo.Arguments = "-H" & " " & "-t " & Indexstr & bartitle & ControlChars.Quote & tempPath & ControlChars.Quote & bar & " -max -no-infofile -device " & disk
+                objripcd.StartInfo.Arguments = "-H" & " " & "-t " & Indexstr & bartitle & ControlChars.Quote & tempPath & Trim(bar) & ControlChars.Quote & " -max -no-infofile -device " & disk
                 ripaudio()
                 'vérification actions post process
                 If cancelled = True Then
