@@ -33,7 +33,7 @@ for file in 'FFMPEG\ffmpeg.exe' 'FFMPEG\ffprobe.exe' 'HandBrake\HandBrakeCLI.exe
 done
 ln -s /usr/share/fonts/truetype/liberation/LiberationSans-Regular.ttf run/arial.ttf
 
-export MONO_IOMAP=all LANG=fr_FR.UTF-8
+export MONO_IOMAP=all LANG=fr_FR.UTF-8 ALSA_CONFIG_PATH=/usr/share/alsa/alsa.conf:$PWD/stubs/asound.conf
 case "${1:-}" in
   start)
     cd run && export FFMPEG_RUN=$PWD

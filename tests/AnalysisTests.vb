@@ -26,10 +26,10 @@ Public Class AnalysisTests
         Ui.Reset()
         Dim main = Ui.Forms.Form1
         main.fencode.Text = "0"
-        CType(Field(main, "objlufs"), Process).StartInfo.Arguments = "--r128 --traditional --overwrite --range=off ""/nowhere/Loudness.wav"""
-        Run(main, "analyse")
-        Assert.Null(Field(main, "analyselufs"))
-        Assert.Null(Field(main, "analysedbfs"))
+        CType(PrivateField(main, "objlufs"), Process).StartInfo.Arguments = "--r128 --traditional --overwrite --range=off ""/nowhere/Loudness.wav"""
+        CallPrivate(main, "analyse")
+        Assert.Null(PrivateField(main, "analyselufs"))
+        Assert.Null(PrivateField(main, "analysedbfs"))
         Assert.Equal("1", main.fencode.Text)
         main.Close()
     End Sub
@@ -54,7 +54,7 @@ Public Class AnalysisTests
         Assert.False(text.Visible)
         info.html.Checked = False
         Assert.True(text.Visible)
-        Run(info.TabControl1, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+        CallPrivate(info.TabControl1, "OnKeyDown", New KeyEventArgs(Keys.Delete))
         Assert.Equal(0, info.TabControl1.TabPages.Count)
         info.Close()
         main.Close()

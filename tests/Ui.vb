@@ -28,7 +28,10 @@ Friend Module Ui
         End Get
     End Property
 
+    ''' <summary>Starts a test afresh: no box answers left, and no window a former test left (Form2's
+    ''' timer would make a new Form1).</summary>
     Public Sub Reset()
+        Forms.Form1 = Nothing : Forms.Form2 = Nothing
         SyncLock handled
             Shown.Clear() : Answers.Clear() : handled.Clear()
             OnDialog = Function(f) False
@@ -37,7 +40,13 @@ Friend Module Ui
 
     Private Sub Watch(state As Object)
         SyncLock handled
-            For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+            Dim open As List(Of Form)
+            Try
+                open = Application.OpenForms.Cast(Of Form)().ToList()
+            Catch ' the list changed meanwhile: look again at the next tick
+                Return
+            End Try
+            For Each f In open
                 If handled.Contains(f) OrElse Not f.Visible Then Continue For
                 If f.GetType().Name = "MessageBoxForm" Then
                     handled.Add(f)

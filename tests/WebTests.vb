@@ -24,11 +24,11 @@ Friend Module Local
         server.Kill() : server.WaitForExit()
     End Sub
 
-    Public Function Field(owner As Object, name As String) As Object
+    Public Function PrivateField(owner As Object, name As String) As Object
         Return owner.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner)
     End Function
 
-    Public Function Run(owner As Object, name As String, ParamArray args As Object()) As Object
+    Public Function CallPrivate(owner As Object, name As String, ParamArray args As Object()) As Object
         Return owner.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(owner, args)
     End Function
 End Module
@@ -78,11 +78,11 @@ Public Class WebTests
         Ui.Reset()
         Dim main = Ui.Forms.Form1
         main.Show()
-        Dim web = CType(Field(main, "objweb"), Process)
+        Dim web = CType(PrivateField(main, "objweb"), Process)
         web.StartInfo = New ProcessStartInfo("/bin/sh") With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Dim show = Function(line As String)
                        web.StartInfo.Arguments = $"-c ""printf '[download] Destination: x.mp4\n[download]   3.1%% of 1.00MiB at Unknown B/s ETA --:--\r{line.Replace("%", "%%")}\n'; sleep 0.5"""
-                       Run(main, "dload")
+                       CallPrivate(main, "dload")
                        Return $"{main.ProgressBar1.Value} {main.Text} {main.tempsrestant.Text}"
                    End Function
         Assert.Equal("43 43% - Shutter Encoder (GUI Version 7.2) Temps restant :  01min 23s", show("[download]  42.7% of 1.00MiB at 10.00KiB/s ETA 01:23"))

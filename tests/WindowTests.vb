@@ -54,12 +54,12 @@ Public Class WindowTests
         Ui.Reset()
         Dim main = Ui.Forms.Form1
         main.Show()
-        Dim opening = Record.Exception(Sub() Run(main, "OnHelpButtonClicked", New ComponentModel.CancelEventArgs()))
+        Dim opening = Record.Exception(Sub() CallPrivate(main, "OnHelpButtonClicked", New ComponentModel.CancelEventArgs()))
         Assert.IsType(Of ComponentModel.Win32Exception)(opening?.InnerException)
         Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(File.ReadAllBytes("Documentation Shutter Encoder.pdf"), 0, 4))
         For Each note As Form In {Ui.Forms.Form6, Ui.Forms.Form7}
             note.Show()
-            Run(note, "OnHelpButtonClicked", New ComponentModel.CancelEventArgs())
+            CallPrivate(note, "OnHelpButtonClicked", New ComponentModel.CancelEventArgs())
             note.Close()
         Next
         Assert.StartsWith("Téléchargement Web vidéo | Liste sites disponibles : ", Ui.Shown(0))
