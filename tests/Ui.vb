@@ -61,14 +61,24 @@ Friend Module Ui
         End SyncLock
     End Sub
 
-    ''' <summary>Pumps the window messages until the condition holds; fails after the timeout.</summary>
+    ''' <summary>Pumps the window messages until the condition holds; fails after the timeout.
+    ''' The main window is hidden meanwhile: the jobs write to its controls from their worker
+    ''' thread, and Mono's drawing is not thread-safe, so painting them then hangs or crashes the
+    ''' runtime now and then.</summary>
     Public Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 120)
-        Dim limit = Date.Now.AddSeconds(seconds)
-        Do Until condition()
-            If Date.Now > limit Then Throw New TimeoutException("still waiting; boxes: " & String.Join(" / ", Shown))
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
+        Dim main = Forms.m_Form1
+        Dim shown = main IsNot Nothing AndAlso main.Visible
+        If shown Then main.Hide()
+        Try
+            Dim limit = Date.Now.AddSeconds(seconds)
+            Do Until condition()
+                If Date.Now > limit Then Throw New TimeoutException("still waiting; boxes: " & String.Join(" / ", Ui.Shown))
+                Application.DoEvents()
+                Thread.Sleep(20)
+            Loop
+        Finally
+            If shown AndAlso Not main.IsDisposed Then main.Show()
+        End Try
     End Sub
 
     ''' <summary>Pumps the window messages for a while.</summary>
