@@ -6,7 +6,8 @@
 Module R128Gain
     Function Run(args As String()) As Integer
         Dim file = MapPath(args.Last())
-        Dim report = Capture("ffmpeg", "-nostats -hide_banner -i """ & file & """ -vn -filter_complex ebur128=peak=true -f null -")
+        ' setpriv ends ffmpeg with this stand-in when the program cancels the analysis.
+        Dim report = Capture("setpriv", "--pdeathsig KILL ffmpeg -nostats -hide_banner -i """ & file & """ -vn -filter_complex ebur128=peak=true -f null -")
         Dim summary = report.Substring(Math.Max(0, report.LastIndexOf("Summary:")))
         Dim loudness = Text.RegularExpressions.Regex.Match(summary, "I:\s+(-?[\d.]+|-inf) LUFS")
         Dim peak = Text.RegularExpressions.Regex.Match(summary, "Peak:\s+(-?[\d.]+|-inf) dBFS")
