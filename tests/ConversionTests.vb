@@ -2,10 +2,8 @@ Public Class ConversionTests
     ''' <summary>One 1 s 1920x1080 25 fps clip for the three DNxHD jobs (the sizes DNxHD accepts).</summary>
     Private Shared ReadOnly hd As New Lazy(Of String)(Function() Media.Clip("dnxhd", "1920x1080", 1))
 
-    ''' <summary>The main window, new (one a failed test left open is closed), CheckBox2 unticked
-    ''' as Mono cannot open folders.</summary>
+    ''' <summary>The main window, CheckBox2 unticked as Mono cannot open folders.</summary>
     Private Shared Function Fresh() As FFMPEG.Form1
-        Ui.Forms.Form1.Close()
         Dim main = Ui.Forms.Form1
         main.Show()
         main.CheckBox2.Checked = False

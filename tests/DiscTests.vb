@@ -9,12 +9,9 @@ Public Class DiscTests
         Return Path.Combine(If(String.IsNullOrEmpty(root), Path.Combine(Environment.CurrentDirectory, "drive"), root), name)
     End Function
 
-    ''' <summary>Starts each test with fresh windows (a failed test leaves its own), the drive
-    ''' empty and the tray closed.</summary>
+    ''' <summary>Starts each test with fresh windows, the drive empty and the tray closed.</summary>
     Private Shared Function Start(job As String) As FFMPEG.Form1
         Ui.Reset()
-        Ui.Forms.Form1 = Nothing
-        Ui.Forms.Form2 = Nothing
         For Each folder In {Drive("disc"), Drive("tray")}
             If Directory.Exists(folder) Then Directory.Delete(folder, True)
         Next
@@ -32,13 +29,9 @@ Public Class DiscTests
         main.Close()
     End Sub
 
-    ''' <summary>Starts the job as "demarrer" does and waits for its worker. The main window is
-    ''' hidden meanwhile: the jobs write to its controls from their worker thread, and Mono's
-    ''' drawing (libgdiplus, pango) is not thread-safe, so painting them at the same time crashes
-    ''' the runtime now and then.</summary>
+    ''' <summary>Starts the job as "demarrer" does and waits for its worker.</summary>
     Private Shared Sub RunJob(main As FFMPEG.Form1, worker As ComponentModel.BackgroundWorker, Optional meanwhile As Action = Nothing)
         main.demarrer.PerformClick()
-        main.Hide()
         Ui.WaitFor(Function()
                        meanwhile?.Invoke()
                        Return Not worker.IsBusy
