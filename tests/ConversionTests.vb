@@ -258,7 +258,7 @@ Public Class ConversionTests
     <Fact>
     Public Sub DroppedFilesAndFoldersAreFilteredByTheExtensionInComboBox2()
         Ui.Reset()
-        Dim root = Path.Combine(Path.GetTempPath(), "ffmpeg-tests", "drop-" & Guid.NewGuid().ToString("N").Substring(0, 6))
+        Dim root = Media.NewFolder("drop")
         Directory.CreateDirectory(Path.Combine(root, "sub", "deep"))
         Dim names = {"a.mp4", "b.wav", "sub/c.MP4", "sub/e.mov", "sub/deep/d.mp4"}
         For Each name In names : File.WriteAllText(Path.Combine(root, name), "") : Next

@@ -38,10 +38,6 @@ Public Class DiscTests
                    End Function)
     End Sub
 
-    Private Shared Function NewFolder(name As String) As String
-        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "ffmpeg-tests", name & "-" & Guid.NewGuid().ToString("N").Substring(0, 6))).FullName
-    End Function
-
     ''' <summary>Answers the program's save dialogs ("Sauvegarde fichier") with this name, and
     ''' closes the reminder window (message) shown before an in/out job.</summary>
     Private Shared Sub AnswerDialogs(Optional saveAs As String = Nothing)
@@ -65,28 +61,21 @@ Public Class DiscTests
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(Descendants(x)))
     End Function
 
-    Private Shared Sub Run(program As String, arguments As String)
-        Dim p = Process.Start(New ProcessStartInfo(program, arguments) With {.UseShellExecute = False, .RedirectStandardError = True, .RedirectStandardOutput = True})
-        p.StandardOutput.ReadToEndAsync()
-        p.StandardError.ReadToEnd()
-        p.WaitForExit()
-    End Sub
-
     ''' <summary>Authors a VIDEO_TS into the folder from a 2 s clip (HandBrake finds no title in a
     ''' shorter one) with the program's own template.</summary>
     Private Shared Sub Author(name As String, folder As String)
         Dim clip = Media.Clip(name, "160x120", 2)
         Dim mpg = Path.ChangeExtension(clip, ".mpg"), xml = Path.ChangeExtension(clip, ".xml")
-        Run("ffmpeg", $"-v error -i ""{clip}"" -target pal-dvd -aspect 16:9 -y ""{mpg}""")
+        Media.Run("ffmpeg", $"-v error -i ""{clip}"" -target pal-dvd -aspect 16:9 -y ""{mpg}""")
         File.WriteAllText(xml, File.ReadAllText("dvdauthor/dvd.xml").Replace("path", mpg))
-        Run("dvdauthor", $"-x ""{xml}"" -o ""{folder}""")
+        Media.Run("dvdauthor", $"-x ""{xml}"" -o ""{folder}""")
     End Sub
 
     ''' <summary>A disc in the drive holding one WAV a track, 2 s each, at 200, 400, 600 Hz.</summary>
     Private Shared Sub AudioCd()
         Directory.CreateDirectory(Drive("disc"))
         For track = 1 To 3
-            Run("ffmpeg", $"-v error -f lavfi -i sine=f={200 * track}:sample_rate=44100 -t 2 -ac 2 -y ""{Drive("disc")}/Track0{track}.wav""")
+            Media.Run("ffmpeg", $"-v error -f lavfi -i sine=f={200 * track}:sample_rate=44100 -t 2 -ac 2 -y ""{Drive("disc")}/Track0{track}.wav""")
         Next
     End Sub
 
@@ -146,7 +135,7 @@ Public Class DiscTests
 
     <Fact>
     Public Sub DvdJobBurnsAListedVideoTsFolderAsItIs()
-        Dim film = NewFolder("ifo")
+        Dim film = Media.NewFolder("ifo")
         Author("ifo", film)
         Dim main = Start("DVD")
         Ui.Answers.Enqueue(DialogResult.No)
@@ -163,7 +152,7 @@ Public Class DiscTests
     Public Sub DvdRipMakesTheNamedMp4()
         Dim main = Start("DVD RIP")
         Author("rip", Drive("disc"))
-        Dim folder = NewFolder("rip")
+        Dim folder = Media.NewFolder("rip")
         AnswerDialogs(Path.Combine(folder, "film"))
         RunJob(main, main.rip)
         Dim ripped = Path.Combine(folder, "film.mp4")
@@ -177,7 +166,7 @@ Public Class DiscTests
     Public Sub CdRipWritesEveryTrack()
         Dim main = Start("CD RIP")
         AudioCd()
-        Dim folder = NewFolder("cd")
+        Dim folder = Media.NewFolder("cd")
         main.dest.Text = folder
         RunJob(main, main.ripcd)
         For track = 1 To 3
@@ -194,7 +183,7 @@ Public Class DiscTests
     Public Sub CdRipWithInOutTakesThatRangeOfTheChosenTrack()
         Dim main = Start("CD RIP")
         AudioCd()
-        Dim folder = NewFolder("cdinout")
+        Dim folder = Media.NewFolder("cdinout")
         main.dest.Text = folder
         ' What Form3 keeps for track 2, from 00:00:01.00 for 00:00:01.00.
         FFMPEG.Form2.inout = 1

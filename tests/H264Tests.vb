@@ -135,8 +135,7 @@ Friend Module Encodes
 
     ''' <summary>A fresh folder holding ten JPEG images, img_01.jpg to img_10.jpg.</summary>
     Function Images(name As String, size As String) As String
-        Dim folder = Path.Combine(Path.GetTempPath(), "ffmpeg-tests", name & "-" & Guid.NewGuid().ToString("N").Substring(0, 6))
-        Directory.CreateDirectory(folder)
+        Dim folder = Media.NewFolder(name)
         Process.Start(New ProcessStartInfo("ffmpeg", $"-v error -f lavfi -i testsrc=size={size}:rate=25 -frames:v 10 ""{folder}/img_%02d.jpg""") With {.UseShellExecute = False}).WaitForExit()
         Return folder
     End Function

@@ -2,8 +2,7 @@ Public Class SetupTests
     ''' <summary>A run folder whose tools are missing, as after a fresh install: only the links at
     ''' FOLDER/name are there, pointing at the missing files.</summary>
     Private Shared Function EmptyRunFolder() As String
-        Dim folder = Path.Combine(Path.GetTempPath(), "ffmpeg-tests", "setup-" & Guid.NewGuid().ToString("N").Substring(0, 6))
-        Directory.CreateDirectory(folder)
+        Dim folder = Media.NewFolder("setup")
         Process.Start(New ProcessStartInfo("/bin/sh", $"-c ""cp -P --parents $(find . -mindepth 2 -type l ! -path './outils/*') '{folder}'""") With {.UseShellExecute = False}).WaitForExit()
         Return folder
     End Function
